@@ -1,0 +1,3 @@
+Public Class Dialog
+
+End Class
