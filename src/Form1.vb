@@ -247,10 +247,9 @@ Public Class Form1
             i = InStr(filename, ":")
             Minute = Strings.Left(filename, i - 1)
             Second = Strings.Right(filename, Len(filename) - i)
+            i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
-                ' i still holds the position of the last colon here. It is therefore above zero
-                ' whether or not a header is written, and the date part gets a leading space.
                 i = i + 1
                 ' si il y a un entete, il est inserer au début du nom
                 result = result + TextBoxEntete.Text
@@ -413,6 +412,7 @@ Public Class Form1
             i = InStr(filename, ":")
             Minute = Strings.Left(filename, i - 1)
             Second = Strings.Right(filename, Len(filename) - i)
+            i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
                 i = i + 1
@@ -555,6 +555,7 @@ Public Class Form1
             i = InStr(filename, ":")
             Minute = Strings.Left(filename, i - 1)
             Second = Strings.Right(filename, Len(filename) - i)
+            i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
                 i = i + 1
@@ -697,6 +698,7 @@ Public Class Form1
             i = InStr(filename, ":")
             Minute = Strings.Left(filename, i - 1)
             Second = Strings.Right(filename, Len(filename) - i)
+            i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
                 i = i + 1
