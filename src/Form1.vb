@@ -29,6 +29,7 @@ Public Class Form1
     Dim Demande(3) As String
     Dim Retour(4) As String
     Dim ToBeStopped As Boolean
+    Dim NbTachesFinies As Integer
     Dim NbImages As Integer
     Dim NbAppareils As Integer
 
@@ -82,12 +83,11 @@ Public Class Form1
                         ' this entry before its name is filled in.
                         Appareil(NbAppareils) = Demande(i)
                         Dialog.Text = "Quel nom veux-tu associer à l'appareil " + Demande(i)
-                        Dialog.TextBoxNom.Text = ""
-                        ' If the dialog is not confirmed, no name is stored. Retour stays empty
-                        ' and the worker keeps waiting.
-                        If Dialog.ShowDialog() = DialogResult.OK Then
-                            Correspondance(NbAppareils) = Dialog.TextBoxNom.Text
-                        End If
+                        ' The question comes back until a name is confirmed with OK.
+                        Do
+                            Dialog.TextBoxNom.Text = ""
+                        Loop Until Dialog.ShowDialog() = DialogResult.OK And Dialog.TextBoxNom.Text <> ""
+                        Correspondance(NbAppareils) = Dialog.TextBoxNom.Text
                         Retour(i) = Correspondance(NbAppareils)
                         NbAppareils = NbAppareils + 1
                     End If
@@ -111,8 +111,9 @@ Public Class Form1
                 renameFile0(i, 0)
             End If
         Next
-        ' The first worker to finish its scan sets this, which ends the loop in demandeConversion.
-        ToBeStopped = True
+        ' The last of the four workers to finish its scan sets this, which ends the loop in
+        ' demandeConversion.
+        If Interlocked.Increment(NbTachesFinies) = 4 Then ToBeStopped = True
 
     End Sub
 
@@ -126,7 +127,7 @@ Public Class Form1
                 renameFile1(i, 1)
             End If
         Next
-        ToBeStopped = True
+        If Interlocked.Increment(NbTachesFinies) = 4 Then ToBeStopped = True
 
     End Sub
 
@@ -141,7 +142,7 @@ Public Class Form1
             End If
         Next
 
-        ToBeStopped = True
+        If Interlocked.Increment(NbTachesFinies) = 4 Then ToBeStopped = True
 
     End Sub
 
@@ -156,7 +157,7 @@ Public Class Form1
             End If
         Next
 
-        ToBeStopped = True
+        If Interlocked.Increment(NbTachesFinies) = 4 Then ToBeStopped = True
 
     End Sub
 
@@ -295,8 +296,8 @@ Public Class Form1
             If NbAppareils = 0 Then
                 Demande(Pict) = metadata.CameraModel
                 ' The worker blocks here, polling every 200 ms, until demandeConversion answers in
-                ' Retour(Pict). The loop ends only when that answer is a non-empty string, so an
-                ' empty nickname keeps the worker waiting.
+                ' Retour(Pict). The loop ends only when that answer is a non-empty string, which
+                ' demandeConversion gives once a name is confirmed.
                 While (Retour(Pict) = "")
                     Thread.Sleep(200)
                 End While
@@ -857,6 +858,7 @@ Public Class Form1
 
             ' nouveau traitement : la demande de conversion doit tourner
             ToBeStopped = False
+            NbTachesFinies = 0
 
             ' ToBeStopped is cleared just above so that the conversion thread of this run does not
             ' exit at once when a previous run has set it.
