@@ -879,12 +879,17 @@ Public Class Form1
             Dim ThrDemande As New System.Threading.Thread(AddressOf demandeConversion)
             ThrDemande.Name = "Conversion"
             ThrDemande.Start()
-
+            ' Renomer and the options stay off until this run is over: the conversion thread ends
+            ' once the four workers are done. DoEvents lets the workers' previews through.
+            While ThrDemande.IsAlive
+                Application.DoEvents()
+                Thread.Sleep(20)
+            End While
 
         End If
 
-        ' Thread.Start returns at once, so the controls are enabled again while the workers are
-        ' still renaming.
+        ' The controls are enabled again once the renaming is over, or at once when no folder was
+        ' chosen.
         ButtonRename.Enabled = True
         TextBoxEntete.Enabled = True
         CheckBoxDate.Enabled = True

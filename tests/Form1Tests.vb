@@ -41,6 +41,8 @@ Public Class Form1Tests
         AddHandler repondeur.Tick, Sub() Repondre(nommer)
         repondeur.Start()
         Controle(Of Button)("ButtonRename").PerformClick()
+        ' Renomer stays off while the workers run, so a second run cannot start under them.
+        Assert.False(Controle(Of Button)("ButtonRename").Enabled And Not CBool(Champ("ToBeStopped")), "Renomer is on while the workers run")
         Dim fin = DateTime.Now.AddSeconds(30)
         While Not CBool(Champ("ToBeStopped")) And DateTime.Now < fin
             Application.DoEvents()
@@ -48,6 +50,7 @@ Public Class Form1Tests
         End While
         repondeur.Dispose()
         Assert.True(CBool(Champ("ToBeStopped")), "the workers did not finish")
+        Assert.True(Controle(Of Button)("ButtonRename").Enabled, "Renomer is not on again")
     End Sub
 
     ' The folder dialog gets OK. A Dialog's first question is answered from here, the next ones
