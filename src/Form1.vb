@@ -21,7 +21,7 @@ Public Class Form1
     Dim Appareil(10000) As String
     Dim Correspondance(10000) As String
     Dim Images() As String  ' nom des images
-    Dim Conv() As Boolean   ' images converties
+    Dim Conv() As Integer   ' images converties : 1 dès qu'une tâche a pris l'image
     ''' <summary>
     ''' There is one slot per worker, indexed by Pict 0 to 3. A worker puts a camera model in
     ''' Demande and waits for the nickname in Retour.
@@ -104,10 +104,9 @@ Public Class Form1
 
     Sub T0()
         For i As Integer = 0 To NbImages - 1
-            ' Each worker scans the whole list. Marking the image before renaming it makes the
-            ' other three skip it.
-            If Not Conv(i) Then
-                Conv(i) = True
+            ' Each worker scans the whole list. Interlocked.Exchange marks the image and returns its
+            ' old mark in one step, so only the first worker to reach it renames it.
+            If Interlocked.Exchange(Conv(i), 1) = 0 Then
                 renameFile0(i, 0)
             End If
         Next
@@ -122,8 +121,7 @@ Public Class Form1
     ''' </summary>
     Sub T1()
         For i As Integer = 0 To NbImages - 1
-            If Not Conv(i) Then
-                Conv(i) = True
+            If Interlocked.Exchange(Conv(i), 1) = 0 Then
                 renameFile1(i, 1)
             End If
         Next
@@ -136,8 +134,7 @@ Public Class Form1
     ''' </summary>
     Sub T2()
         For i As Integer = 0 To NbImages - 1
-            If Not Conv(i) Then
-                Conv(i) = True
+            If Interlocked.Exchange(Conv(i), 1) = 0 Then
                 renameFile2(i, 2)
             End If
         Next
@@ -151,8 +148,7 @@ Public Class Form1
     ''' </summary>
     Sub T3()
         For i As Integer = 0 To NbImages - 1
-            If Not Conv(i) Then
-                Conv(i) = True
+            If Interlocked.Exchange(Conv(i), 1) = 0 Then
                 renameFile3(i, 3)
             End If
         Next
@@ -849,7 +845,7 @@ Public Class Form1
             For Each imagename In My.Computer.FileSystem.GetFiles( _
                 SelectedPath, FileIO.SearchOption.SearchTopLevelOnly, "*.jpg")
                 Images(NbImages) = imagename
-                Conv(NbImages) = False
+                Conv(NbImages) = 0
                 NbImages = NbImages + 1
             Next
 
