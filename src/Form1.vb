@@ -348,12 +348,15 @@ Public Class Form1
         fs.Close()
 
         ' An existing file with the new name is never overwritten; the image keeps its old name
-        ' instead. When the name is unchanged, nothing is done.
-        If Not FileExists(result) Then
-            If Not (NameFile = result) Then
-                Rename(NameFile, result)
+        ' instead. When the name is unchanged, nothing is done. The workers check and rename one
+        ' at a time, so two photos given the same name cannot both pass the check.
+        SyncLock Images
+            If Not FileExists(result) Then
+                If Not (NameFile = result) Then
+                    Rename(NameFile, result)
+                End If
             End If
-        End If
+        End SyncLock
 
 
     End Sub
@@ -493,11 +496,13 @@ Public Class Form1
         result = result + ".jpg"
         fs.Close()
 
-        If Not FileExists(result) Then
-            If Not (NameFile = result) Then
-                Rename(NameFile, result)
+        SyncLock Images
+            If Not FileExists(result) Then
+                If Not (NameFile = result) Then
+                    Rename(NameFile, result)
+                End If
             End If
-        End If
+        End SyncLock
 
 
     End Sub
@@ -636,11 +641,13 @@ Public Class Form1
         result = result + ".jpg"
         fs.Close()
 
-        If Not FileExists(result) Then
-            If Not (NameFile = result) Then
-                Rename(NameFile, result)
+        SyncLock Images
+            If Not FileExists(result) Then
+                If Not (NameFile = result) Then
+                    Rename(NameFile, result)
+                End If
             End If
-        End If
+        End SyncLock
 
 
     End Sub
@@ -779,11 +786,13 @@ Public Class Form1
         result = result + ".jpg"
         fs.Close()
 
-        If Not FileExists(result) Then
-            If Not (NameFile = result) Then
-                Rename(NameFile, result)
+        SyncLock Images
+            If Not FileExists(result) Then
+                If Not (NameFile = result) Then
+                    Rename(NameFile, result)
+                End If
             End If
-        End If
+        End SyncLock
 
 
     End Sub
