@@ -223,12 +223,13 @@ Public Class Form1
         ' DateTaken is treated as missing. The header is only added inside this block, so a photo
         ' without a date gets no header.
         If Not (metadata.DateTaken = Nothing) Then
-            filename = metadata.DateTaken
+            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
             i = InStr(filename, "/")
-            ' Each step cuts the text at the next separator. Text read as dd/mm/yyyy hh:mm:ss is
-            ' written later as yyyy-mm-dd, and a time like 09:05:07 becomes 09h05'07. If a
-            ' separator is missing, InStr returns 0 and Left gets a length of -1, which throws.
+            ' DateTaken is in the current culture's form, so it is read back in that culture and
+            ' written out in this one. Each step cuts the text at the next separator. Text read as
+            ' dd/mm/yyyy hh:mm:ss is written later as yyyy-mm-dd, and a time like 09:05:07 becomes
+            ' 09h05'07.
             Day = Strings.Left(filename, i - 1)
             filename = Strings.Right(filename, Len(filename) - i)
             i = InStr(filename, "/")
@@ -394,7 +395,7 @@ Public Class Form1
         i = 0
         result = folder + "\"
         If Not (metadata.DateTaken = Nothing) Then
-            filename = metadata.DateTaken
+            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
             i = InStr(filename, "/")
             Day = Strings.Left(filename, i - 1)
@@ -539,7 +540,7 @@ Public Class Form1
         i = 0
         result = folder + "\"
         If Not (metadata.DateTaken = Nothing) Then
-            filename = metadata.DateTaken
+            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
             i = InStr(filename, "/")
             Day = Strings.Left(filename, i - 1)
@@ -684,7 +685,7 @@ Public Class Form1
         i = 0
         result = folder + "\"
         If Not (metadata.DateTaken = Nothing) Then
-            filename = metadata.DateTaken
+            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
             i = InStr(filename, "/")
             Day = Strings.Left(filename, i - 1)
