@@ -200,6 +200,9 @@ Public Class Form1
             Dim d As New SetImageCallback(AddressOf SetPict0)
             Me.Invoke(d, New Object() {pb.Image})
         End If
+        ' The preview has its own clone, so the temporary PictureBox and its image are released.
+        pb.Image.Dispose()
+        pb.Dispose()
 
 
         ' extraction de la date et l'heure uniquement si elle existe
@@ -380,6 +383,8 @@ Public Class Form1
             Dim d As New SetImageCallback(AddressOf SetPict1)
             Me.Invoke(d, New Object() {pb.Image})
         End If
+        pb.Image.Dispose()
+        pb.Dispose()
 
         ' extraction de la date et l'heure uniquement si elle existe
         Dim fs As New FileStream(NameFile, FileMode.Open, FileAccess.Read, FileShare.Read)
@@ -525,6 +530,8 @@ Public Class Form1
             Dim d As New SetImageCallback(AddressOf SetPict2)
             Me.Invoke(d, New Object() {pb.Image})
         End If
+        pb.Image.Dispose()
+        pb.Dispose()
 
         ' extraction de la date et l'heure uniquement si elle existe
         Dim fs As New FileStream(NameFile, FileMode.Open, FileAccess.Read, FileShare.Read)
@@ -670,6 +677,8 @@ Public Class Form1
             Dim d As New SetImageCallback(AddressOf SetPict3)
             Me.Invoke(d, New Object() {pb.Image})
         End If
+        pb.Image.Dispose()
+        pb.Dispose()
 
         ' extraction de la date et l'heure uniquement si elle existe
         Dim fs As New FileStream(NameFile, FileMode.Open, FileAccess.Read, FileShare.Read)
