@@ -230,9 +230,8 @@ Public Class Form1
             ' il est organisé jj/mm/aaaa hh:mm:ss
             i = InStr(filename, "/")
             ' DateTaken is in the current culture's form, so it is read back in that culture and
-            ' written out in this one. Each step cuts the text at the next separator. Text read as
-            ' dd/mm/yyyy hh:mm:ss is written later as yyyy-mm-dd, and a time like 09:05:07 becomes
-            ' 09h05'07.
+            ' written again as dd/mm/yyyy hh:mm:ss. Each step cuts the text at the next separator.
+            ' The date is written later as yyyy-mm-dd, and a time like 09:05:07 becomes 09h05'07.
             Day = Strings.Left(filename, i - 1)
             filename = Strings.Right(filename, Len(filename) - i)
             i = InStr(filename, "/")
