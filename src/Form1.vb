@@ -212,7 +212,7 @@ Public Class Form1
         Dim decoder As New JpegBitmapDecoder(fs, BitmapCreateOptions.PreservePixelFormat, BitmapCacheOption.Default)
         Dim bmp As BitmapSource = decoder.Frames(0)
         Dim metadata As BitmapMetadata = bmp.Metadata
-        Dim filename As String
+        Dim dateText As String
         Dim result As String
         Dim i As Integer
         Dim Year, Month, Day, Hour, Minute, Second As String
@@ -226,27 +226,27 @@ Public Class Form1
         ' DateTaken is treated as missing. The header is only added inside this block, so a photo
         ' without a date gets no header.
         If Not (metadata.DateTaken = Nothing) Then
-            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            dateText = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
-            i = InStr(filename, "/")
+            i = InStr(dateText, "/")
             ' DateTaken is in the current culture's form, so it is read back in that culture and
             ' written again as dd/mm/yyyy hh:mm:ss. Each step cuts the text at the next separator.
             ' The date is written later as yyyy-mm-dd, and a time like 09:05:07 becomes 09h05'07.
-            Day = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, "/")
-            Month = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
+            Day = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, "/")
+            Month = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
 
-            i = InStr(filename, " ")
-            Year = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Hour = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Minute = Strings.Left(filename, i - 1)
-            Second = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, " ")
+            Year = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Hour = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Minute = Strings.Left(dateText, i - 1)
+            Second = Strings.Right(dateText, Len(dateText) - i)
             i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
@@ -390,7 +390,7 @@ Public Class Form1
         Dim decoder As New JpegBitmapDecoder(fs, BitmapCreateOptions.PreservePixelFormat, BitmapCacheOption.Default)
         Dim bmp As BitmapSource = decoder.Frames(0)
         Dim metadata As BitmapMetadata = bmp.Metadata
-        Dim filename As String
+        Dim dateText As String
         Dim result As String
         Dim i As Integer
         Dim Year, Month, Day, Hour, Minute, Second As String
@@ -399,24 +399,24 @@ Public Class Form1
         i = 0
         result = folder + "\"
         If Not (metadata.DateTaken = Nothing) Then
-            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            dateText = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
-            i = InStr(filename, "/")
-            Day = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, "/")
-            Month = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, "/")
+            Day = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, "/")
+            Month = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
 
-            i = InStr(filename, " ")
-            Year = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Hour = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Minute = Strings.Left(filename, i - 1)
-            Second = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, " ")
+            Year = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Hour = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Minute = Strings.Left(dateText, i - 1)
+            Second = Strings.Right(dateText, Len(dateText) - i)
             i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
@@ -537,7 +537,7 @@ Public Class Form1
         Dim decoder As New JpegBitmapDecoder(fs, BitmapCreateOptions.PreservePixelFormat, BitmapCacheOption.Default)
         Dim bmp As BitmapSource = decoder.Frames(0)
         Dim metadata As BitmapMetadata = bmp.Metadata
-        Dim filename As String
+        Dim dateText As String
         Dim result As String
         Dim i As Integer
         Dim Year, Month, Day, Hour, Minute, Second As String
@@ -546,24 +546,24 @@ Public Class Form1
         i = 0
         result = folder + "\"
         If Not (metadata.DateTaken = Nothing) Then
-            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            dateText = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
-            i = InStr(filename, "/")
-            Day = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, "/")
-            Month = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, "/")
+            Day = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, "/")
+            Month = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
 
-            i = InStr(filename, " ")
-            Year = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Hour = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Minute = Strings.Left(filename, i - 1)
-            Second = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, " ")
+            Year = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Hour = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Minute = Strings.Left(dateText, i - 1)
+            Second = Strings.Right(dateText, Len(dateText) - i)
             i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
@@ -684,7 +684,7 @@ Public Class Form1
         Dim decoder As New JpegBitmapDecoder(fs, BitmapCreateOptions.PreservePixelFormat, BitmapCacheOption.Default)
         Dim bmp As BitmapSource = decoder.Frames(0)
         Dim metadata As BitmapMetadata = bmp.Metadata
-        Dim filename As String
+        Dim dateText As String
         Dim result As String
         Dim i As Integer
         Dim Year, Month, Day, Hour, Minute, Second As String
@@ -693,24 +693,24 @@ Public Class Form1
         i = 0
         result = folder + "\"
         If Not (metadata.DateTaken = Nothing) Then
-            filename = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+            dateText = CDate(metadata.DateTaken).ToString("dd/MM/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             ' il est organisé jj/mm/aaaa hh:mm:ss
-            i = InStr(filename, "/")
-            Day = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, "/")
-            Month = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, "/")
+            Day = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, "/")
+            Month = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
 
-            i = InStr(filename, " ")
-            Year = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Hour = Strings.Left(filename, i - 1)
-            filename = Strings.Right(filename, Len(filename) - i)
-            i = InStr(filename, ":")
-            Minute = Strings.Left(filename, i - 1)
-            Second = Strings.Right(filename, Len(filename) - i)
+            i = InStr(dateText, " ")
+            Year = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Hour = Strings.Left(dateText, i - 1)
+            dateText = Strings.Right(dateText, Len(dateText) - i)
+            i = InStr(dateText, ":")
+            Minute = Strings.Left(dateText, i - 1)
+            Second = Strings.Right(dateText, Len(dateText) - i)
             i = 0
             ' toutes ces informations sont uniquement là si elles existent
             If TextBoxEntete.Text <> "" Then
